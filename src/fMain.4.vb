@@ -266,7 +266,8 @@ Partial Public Class fMain
         Dim account As SecurityIdentifier
 
         ' Returns True when any group in the current token is the account administrator SID or the
-        ' built-in Administrators SID.
+        ' built-in Administrators SID. Where the groups can't be read (Mono), none is counted.
+        Try
         For Each admins In identity.Groups
             If admins.IsValidTargetType(GetType(SecurityIdentifier)) Then
                 account = TryCast( _
@@ -281,6 +282,8 @@ Partial Public Class fMain
                 End If
             End If
         Next
+        Catch ex As NotImplementedException
+        End Try
 
         Return False
     End Function
@@ -357,7 +360,6 @@ Partial Public Class fMain
             If UltimaComprobacion - DateTime.Today.Day() >= 14 Or DateTime.Today.Day - UltimaComprobacion >= 14 Then
                 tContr.Enabled = True
                 work_http.RunWorkerAsync()
-                work_descargas.RunWorkerAsync()
             Else
                 CargarSatList("")
                 work_descargas.RunWorkerAsync()
@@ -410,11 +412,10 @@ Partial Public Class fMain
         listSat.Enabled = True
     End Sub
     Private Sub work_sats_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles work_http.DoWork
-        ' If GetHTML fails, CodigoBruto keeps its previous value and the downloads worker is still
-        ' started.
+        ' If GetHTML fails, CodigoBruto keeps its previous value. tContr_Tick parses the page and
+        ' then starts the downloads worker.
         On Error Resume Next
         sEstado1.Text = "Connecting with service..."
         CodigoBruto = GetHTML("http://en.kingofsat.net/satellites.php", "SATUpdater")
-        work_descargas.RunWorkerAsync()
     End Sub
 End Class

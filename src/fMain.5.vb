@@ -396,11 +396,12 @@ Partial Public Class fMain
 
 
         ' Polls until the background worker finishes; the timer is stopped first so GetSATS2 runs
-        ' only once.
+        ' only once. The counts are read once the list is filled.
         If work_http.IsBusy = False Then
             tContr.Enabled = False
 
             GetSATS2()
+            work_descargas.RunWorkerAsync()
 
         End If
 
