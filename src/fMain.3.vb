@@ -99,7 +99,7 @@ Partial Public Class fMain
     ' Función magica
     Sub GetINIFile(ByVal DownloadLink As String, ByVal FileName As String, ByVal SatlistIndex As Integer)
         Dim CodigoBruto As String
-        If UsarKhzToolStripMenuItem.CheckState = CheckState.Checked Then DownloadLink = Replace(DownloadLink, "0", "1")
+        If UsarKhzToolStripMenuItem.CheckState = CheckState.Checked Then DownloadLink = Replace(DownloadLink, "fkhz=0", "fkhz=1")
         CodigoBruto = GetHTML("http://en.kingofsat.net/" & DownloadLink, "UpdateTransponders")
 
         ' A numeric result means GetHTML failed, so nothing is written.

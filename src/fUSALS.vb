@@ -30,11 +30,11 @@ Public Class fUsals
 
             'Sacar numero satelite de gms llegir
 
-            aSat = Split(comboSat.Text, " ", 2)
+            aSat = Split(comboSat.Text, " ", 3)
             s1 = Replace(aSat(0), "º", "")
 
-            ' Split stops at the first space, so aSat(1) is subitem 1, and "E" makes the position
-            ' negative.
+            ' Split stops at the second space, so aSat(1) is the E or W of the position, and "E"
+            ' makes the position negative.
             If aSat(1) = "E" Then
                 ssT = CInt("-" & s1)
             Else
