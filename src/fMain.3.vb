@@ -93,6 +93,8 @@ Partial Public Class fMain
             i = sr.Read(buf, 0, 256)
             str += s
         Loop
+        ' Closing the response hands its connection back; Mono keeps it busy until then.
+        response.Close()
         Return str
     End Function
 
