@@ -13,7 +13,7 @@ Public Class Ejecucion
 
     ' Ajustes are "name=value" registry values left by an earlier run.
     Public Sub New(ByVal ParamArray Ajustes() As String)
-        Servidor()
+        IniciarServidor()
         Directory.CreateDirectory(Path.GetDirectoryName(Registro))
         If Ajustes.Length > 0 Then
             File.WriteAllText(Registro, "<values>" & String.Concat(Ajustes.Select(Function(a) "<value name=""" & a.Split("="c)(0) & """ type=""string"">" & a.Split("="c)(1) & "</value>")) & "</values>")

@@ -3,6 +3,18 @@ Imports System.Net.Sockets
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
+' Every test class is in this collection, so the stand-in is stopped once they have all run.
+<CollectionDefinition("Programa")>
+Public Class ColeccionPrograma
+    Implements ICollectionFixture(Of ColeccionPrograma), IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Servidor IsNot Nothing AndAlso Not Servidor.HasExited Then Servidor.Kill()
+        Directory.Delete(Carpeta, True)
+    End Sub
+
+End Class
+
 ''' <summary>
 ''' Test harness: starts the web stand-in (stubs/) and then the program, once, on a UI thread of
 ''' its own through My.Application, the way the program starts; test steps run on that thread.
@@ -11,6 +23,7 @@ Module Programa
 
     Public ReadOnly Carpeta As String = Path.Combine(Path.GetTempPath, "easytp-tests-" & Process.GetCurrentProcess.Id)
     Public Puerto As Integer
+    Public Servidor As Process
     Private Principal As fMain
 
     Public ReadOnly Property Ventana As fMain
@@ -21,16 +34,15 @@ Module Programa
     End Property
 
     ' The web stand-in, once; the program reaches it through http_proxy.
-    Public Sub Servidor()
+    Public Sub IniciarServidor()
         If Puerto <> 0 Then Exit Sub
         Directory.CreateDirectory(Carpeta)
         Dim Libre As New TcpListener(IPAddress.Loopback, 0)
         Libre.Start() : Puerto = CType(Libre.LocalEndpoint, IPEndPoint).Port : Libre.Stop()
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(Carpeta, "registry"))
         Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & Puerto)
-        Dim Servidor As Process = Process.Start(New ProcessStartInfo("mono", "WebStandIn.exe " & Puerto & " """ & Carpeta & """") With {
+        Servidor = Process.Start(New ProcessStartInfo("mono", "WebStandIn.exe " & Puerto & " """ & Carpeta & """") With {
             .UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory})
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Servidor.Kill()
         Esperar(Function()
                     Try
                         Using c As New TcpClient("127.0.0.1", Puerto)
@@ -43,7 +55,7 @@ Module Programa
     End Sub
 
     Private Sub Iniciar()
-        Servidor()
+        IniciarServidor()
         ' Settings as a previous run leaves them, with a WebUpdate due, as after Help > Forze WebUpdate.
         For Each Valor As String In {"h=500", "w=700", "l=0", "t=0", "nombrehttp=1", "ponerfecha=1", "upd=" & (Date.Today.Day + 15)}
             GuardarREG(Valor.Split("="c)(0), Valor.Split("="c)(1))

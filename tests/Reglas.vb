@@ -1,6 +1,7 @@
 ''' <summary>
 ''' The rules the jobs rest on: the INI file class, the list page parser and a failed download.
 ''' </summary>
+<Collection("Programa")>
 Public Class Reglas
 
     Private ReadOnly Ini As New cIniArray

@@ -1,6 +1,7 @@
 ''' <summary>
 ''' The jobs that end or restart the program, run from EasyTP.exe as a user runs it.
 ''' </summary>
+<Collection("Programa")>
 Public Class Reinicios
 
     Private ReadOnly Cierres As String = Path.Combine(Carpeta, "c.log")

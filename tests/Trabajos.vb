@@ -3,6 +3,7 @@ Imports System.Windows.Forms
 ''' <summary>
 ''' One test a job of shared/JOBS.md, run in the started program against the web stand-in.
 ''' </summary>
+<Collection("Programa")>
 Public Class Trabajos
 
     Private ReadOnly v As fMain = Ventana
