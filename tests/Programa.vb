@@ -22,7 +22,7 @@ End Class
 Module Programa
 
     Public ReadOnly Carpeta As String = Path.Combine(Path.GetTempPath, "easytp-tests-" & Process.GetCurrentProcess.Id)
-    Public Puerto As Integer
+    Private Puerto As Integer
     Public Servidor As Process
     Private Principal As fMain
 

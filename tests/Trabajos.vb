@@ -14,9 +14,8 @@ Public Class Trabajos
     End Function
 
     Private Function Fichero(ByVal Nombre As String) As String
-        Dim Ruta As String = Path.Combine(Carpeta, Nombre)
-        If File.Exists(Ruta) Then File.Delete(Ruta)
-        Return Ruta
+        File.Delete(Path.Combine(Carpeta, Nombre))
+        Return Path.Combine(Carpeta, Nombre)
     End Function
 
     <Fact>
