@@ -205,6 +205,9 @@ Module funciones
             key = reg.CreateSubKey("Software\Obvitro-Software\" & Application.ProductName & SubCarpeta)
 
             key.SetValue(Titulo, Parametro)
+            ' Closing the key writes the value at once; Mono would otherwise write it later, and an
+            ' exit can come first.
+            key.Close()
             Return True
         Catch
             Return False
