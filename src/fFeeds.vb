@@ -200,7 +200,8 @@ Public Class fFeeds
     End Sub
 
     Private Sub work_fly_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles work_fly.DoWork
-        Me.LimpiarStream(Me.txtURL.Text)
+        ' LimpiarStream changes the controls, so it runs on the form's own thread.
+        Me.Invoke(New MethodInvoker(Sub() Me.LimpiarStream(Me.txtURL.Text)))
     End Sub
 
     Private Sub btnpegar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnpegar.Click

@@ -10,8 +10,7 @@ Partial Public Class fMain
 
     Public Sub GetSATS2()
         Try
-            ' Turns off the cross-thread check for every control in the process, so control
-            ' updates made from BackgroundWorker threads do not throw InvalidOperationException.
+            ' Turns off the cross-thread check for every control in the process.
             Control.CheckForIllegalCrossThreadCalls = False
             Dim lstPOS As String
             Dim lstNAME As String
@@ -413,9 +412,12 @@ Partial Public Class fMain
     End Sub
     Private Sub work_sats_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles work_http.DoWork
         ' If GetHTML fails, CodigoBruto keeps its previous value. tContr_Tick parses the page and
-        ' then starts the downloads worker.
+        ' then starts the downloads worker. Both lines change the status bar, so they run on the UI
+        ' thread.
         On Error Resume Next
-        sEstado1.Text = "Connecting with service..."
-        CodigoBruto = GetHTML("http://en.kingofsat.net/satellites.php", "SATUpdater")
+        Me.Invoke(New MethodInvoker(Sub()
+                                        sEstado1.Text = "Connecting with service..."
+                                        CodigoBruto = GetHTML("http://en.kingofsat.net/satellites.php", "SATUpdater")
+                                    End Sub))
     End Sub
 End Class

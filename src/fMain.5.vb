@@ -307,7 +307,7 @@ Partial Public Class fMain
         Try
             ' This flag is shared, so it turns off the cross-thread check for every control in the
             ' process.
-            Control.CheckForIllegalCrossThreadCalls = False 'Desactivamos el error, ya que tenemos que cambiar el contenido de una instancia en otro Thread. 
+            Control.CheckForIllegalCrossThreadCalls = False
             Dim queso As String = PeticionHTTP("http://counter.example/control/easytp/downloads.dat", "easytp")
             Dim lineslist() As String = Split(queso, vbNewLine)
             Dim dik As Short
@@ -333,7 +333,7 @@ Partial Public Class fMain
     End Sub
     Private Sub MostrarRates()
         Try
-            Control.CheckForIllegalCrossThreadCalls = False 'Desactivamos el error, ya que tenemos que cambiar el contenido de una instancia en otro Thread. 
+            Control.CheckForIllegalCrossThreadCalls = False
             Dim queso As String = PeticionHTTP("http://counter.example/control/easytp/rates.dat", "easytp")
             Dim lineslist() As String = Split(queso, vbNewLine)
             Dim dik As Short

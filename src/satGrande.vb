@@ -60,12 +60,12 @@ Partial Public Class fMain
     End Sub
 
     ''' <summary>
-    ''' The three requests run one after another on the BackgroundWorker thread, away from the UI
-    ''' thread.
+    ''' The three requests run one after another. The two that fill the list run on the UI thread,
+    ''' which alone may change its controls; MostrarEject runs on the BackgroundWorker thread.
     ''' </summary>
     Private Sub work_descargas_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles work_descargas.DoWork
-        MostrarDescargas()
-        MostrarRates()
+        Me.Invoke(New MethodInvoker(AddressOf MostrarDescargas))
+        Me.Invoke(New MethodInvoker(AddressOf MostrarRates))
         MostrarEject()
 
     End Sub
