@@ -39,8 +39,11 @@ Public Class Ejecucion
         Dim Orden As New ProcessStartInfo("xdotool", Argumentos) With {.UseShellExecute = False, .RedirectStandardError = True}
         Orden.EnvironmentVariables("DISPLAY") = Display
         Using p As Process = Process.Start(Orden)
-            p.StandardError.ReadToEnd()
-            p.WaitForExit()
+            p.BeginErrorReadLine()
+            If Not p.WaitForExit(30000) Then
+                p.Kill()
+                Throw New TimeoutException("xdotool " & Argumentos)
+            End If
         End Using
     End Sub
 

@@ -1,5 +1,6 @@
 Imports System.Net
 Imports System.Net.Sockets
+Imports System.Runtime.ExceptionServices
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -25,6 +26,8 @@ Module Programa
     Private Puerto As Integer
     Public Servidor As Process
     Private Principal As fMain
+    ' What the program threw on its UI thread and no test has reported yet.
+    Private ErrorUI As Exception
 
     Public ReadOnly Property Ventana As fMain
         Get
@@ -62,7 +65,18 @@ Module Programa
         Next
         Dim Hilo As New Thread(Sub()
                                    Principal = EasyTP.My.MyProject.Forms.fMain
-                                   EasyTP.My.MyProject.Application.Run(New String() {})
+                                   ' The program's temporary files go to the tests' folder.
+                                   AddHandler Principal.Load, Sub()
+                                                                  Principal.RutaTempCache = Path.Combine(Carpeta, "satlist.cache")
+                                                                  Principal.RutaTempINI = Path.Combine(Carpeta, "temp.ini")
+                                                              End Sub
+                                   AddHandler Application.ThreadException, Sub(s, e) ErrorUI = e.Exception
+                                   Try
+                                       EasyTP.My.MyProject.Application.Run(New String() {})
+                                   Catch ex As Exception
+                                       ' Under Mono a timer's exception ends the message loop.
+                                       ErrorUI = ex
+                                   End Try
                                End Sub)
         Hilo.IsBackground = True
         Hilo.SetApartmentState(ApartmentState.STA)
@@ -85,12 +99,22 @@ Module Programa
     End Sub
 
     Public Function EnUI(Of T)(ByVal Funcion As Func(Of T)) As T
-        Return CType(Ventana.Invoke(Funcion), T)
+        Return CType(Terminar(Ventana.BeginInvoke(Funcion)), T)
     End Function
 
     Public Sub EnUI(ByVal Accion As Action)
-        Ventana.Invoke(Accion)
+        Terminar(Ventana.BeginInvoke(Accion))
     End Sub
+
+    ' Waits, within a time limit, for a step started on the UI thread; what the program threw
+    ' there meanwhile fails the test that is running.
+    Private Function Terminar(ByVal Resultado As IAsyncResult) As Object
+        Dim Hecho As Boolean = Resultado.AsyncWaitHandle.WaitOne(30000)
+        Dim Lanzada As Exception = Interlocked.Exchange(ErrorUI, Nothing)
+        If Lanzada IsNot Nothing Then ExceptionDispatchInfo.Capture(Lanzada).Throw()
+        If Not Hecho Then Throw New TimeoutException("The program's UI thread did not answer")
+        Return Ventana.EndInvoke(Resultado)
+    End Function
 
     ''' <summary>
     ''' Starts Accion on the UI thread, then answers each dialog it opens, in order, and waits for
@@ -107,7 +131,7 @@ Module Programa
             EnUI(Sub() Respuesta(Dialogo))
             Esperar(Function() EnUI(Function() Not Dialogo.Visible))
         Next
-        Ventana.EndInvoke(Resultado)
+        Terminar(Resultado)
     End Sub
 
     ' Calls a private member of the main form on the UI thread.

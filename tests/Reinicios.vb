@@ -26,7 +26,9 @@ Public Class Reinicios
 
     <Fact>
     Sub Ajustes_SeConservanAlReiniciar()
-        Using Programa As New Ejecucion("personalizar=1", "ponerfecha=0", "nombrehttp=0", "khz=1", "h=500", "w=700", "l=0", "t=0", "upd=" & Date.Today.Day)
+        Using Programa As New Ejecucion("personalizar=0", "ponerfecha=0", "nombrehttp=0", "khz=1", "h=500", "w=700", "l=0", "t=0", "upd=" & Date.Today.Day)
+            ' Settings > Custom sat name, then File > Exit.
+            Programa.Teclas("Escape alt+f Left Left Down Down Return")
             Programa.Teclas("Escape alt+f e")
             Assert.True(Programa.Proceso.WaitForExit(20000))
             Assert.Equal({"1", "0", "0", "1"}, {Programa.Valor("personalizar"), Programa.Valor("ponerfecha"), Programa.Valor("nombrehttp"), Programa.Valor("khz")})
