@@ -83,11 +83,12 @@ Partial Public Class fMain
                 If InStr(lstPOS, "E") > 0 Then
                     lstLatLon = Replace(lstLatLon, "E", "")
                     lstLatLon = Replace(lstLatLon, ".", "")
-                    ' East IDs of 1 to 3 digits are zero-padded to four. Example: "19.2E" becomes
-                    ' "192", then "0192".
+                    ' East IDs of 1 to 3 digits are zero-padded to four, and 100.0E and on
+                    ' already have four. Example: "19.2E" becomes "192", then "0192".
                     If lstLatLon.Length = 1 Then lstID = "000" & lstLatLon
                     If lstLatLon.Length = 2 Then lstID = "00" & lstLatLon
                     If lstLatLon.Length = 3 Then lstID = "0" & lstLatLon
+                    If lstLatLon.Length = 4 Then lstID = lstLatLon
                 End If
                 satListItem.SubItems.Add(lstID.ToString)
                 satListItem.Tag = lstURL

@@ -93,9 +93,10 @@ Module Programa
         Loop
     End Sub
 
-    ' Until the list is filled and the counts are read.
+    ' Until the list is filled and the counts are read. GetSATS2 lets this check run between
+    ' two satellites, while the status still says it is updating.
     Public Sub EsperarLista()
-        Esperar(Function() EnUI(Function() Principal.listSat.Enabled AndAlso Not Principal.tContr.Enabled AndAlso Not Principal.work_http.IsBusy AndAlso Not Principal.work_descargas.IsBusy))
+        Esperar(Function() EnUI(Function() Principal.listSat.Enabled AndAlso Not Principal.tContr.Enabled AndAlso Not Principal.work_http.IsBusy AndAlso Not Principal.work_descargas.IsBusy AndAlso Principal.sEstado1.Text <> "Updating list ..."))
     End Sub
 
     Public Function EnUI(Of T)(ByVal Funcion As Func(Of T)) As T

@@ -45,7 +45,7 @@ Public Class Reinicios
             Thread.Sleep(1000)
             Programa.Teclas("Return", EnLaVentana:=False)
             Assert.True(Programa.Proceso.WaitForExit(20000))
-            Esperar(Function() File.Exists(Cache) AndAlso Ini.IniGet(Cache, "SATINFO", "sats") = "4")
+            Esperar(Function() File.Exists(Cache) AndAlso Ini.IniGet(Cache, "SATINFO", "sats") = "5")
             Thread.Sleep(2000)
             Programa.Teclas("Escape alt+f e")
             Esperar(Function() LineasDeCierre() = Antes + 2)

@@ -22,17 +22,17 @@ Public Class Trabajos
     Sub Inicio_AbreLaVentanaConVersionYLista()
         Assert.Equal("EasyTP " & GetType(fMain).Assembly.GetName.Version.ToString(2), EnUI(Function() v.Text))
         Assert.True(EnUI(Function() v.UsarNombreHTTPEnNombreINIToolStripMenuItem.Checked))
-        Assert.Equal(4, EnUI(Function() v.listSat.Items.Count))
+        Assert.Equal(5, EnUI(Function() v.listSat.Items.Count))
     End Sub
 
     <Fact>
     Sub WebUpdate_ListaLosSatelitesYLosGuardaEnLaCache()
         File.Delete(v.RutaTempCache)
         Actualizar()
-        Assert.Equal("Satellites found: 4 (WebUpdate)", EnUI(Function() v.sEstado1.Text))
-        Assert.Equal({"4.8º E", "13.0º E", "19.2º E", "30.0º W"}, Columna(0))
-        Assert.Equal({"0048", "0130", "0192", "3300"}, Columna(5))
-        Assert.Equal("4", Ini.IniGet(v.RutaTempCache, "SATINFO", "sats"))
+        Assert.Equal("Satellites found: 5 (WebUpdate)", EnUI(Function() v.sEstado1.Text))
+        Assert.Equal({"4.8º E", "13.0º E", "19.2º E", "30.0º W", "105.5º E"}, Columna(0))
+        Assert.Equal({"0048", "0130", "0192", "3300", "1055"}, Columna(5))
+        Assert.Equal("5", Ini.IniGet(v.RutaTempCache, "SATINFO", "sats"))
         Assert.Equal("dl.php?pos=30.0W&fkhz=0", Ini.IniGet(v.RutaTempCache, "SAT_3", "tag"))
         Assert.Equal(CStr(Date.Today.Day), LeerREG("upd"))
     End Sub
@@ -42,7 +42,7 @@ Public Class Trabajos
         Actualizar()
         Ini.IniWrite(v.RutaTempCache, "SAT_1", "name", "Hot Bird 13C")
         Actualizar(Web:=False)
-        Assert.Equal("Satellites found: 4 (Cache)", EnUI(Function() v.sEstado1.Text))
+        Assert.Equal("Satellites found: 5 (Cache)", EnUI(Function() v.sEstado1.Text))
         Assert.Equal("Hot Bird 13C", Columna(1)(1))
         Actualizar()
     End Sub
@@ -57,7 +57,7 @@ Public Class Trabajos
         EnUI(Sub() v.btnbuscar.PerformClick())
         Assert.Equal({"Hot Bird 13B"}, Columna(1))
         EnUI(Sub() v.btnShowall.PerformClick())
-        Assert.Equal(4, Columna(1).Length)
+        Assert.Equal(5, Columna(1).Length)
     End Sub
 
     <Fact>
@@ -69,7 +69,7 @@ Public Class Trabajos
         Llamar("listSat_ColumnClick", v.listSat, New ColumnClickEventArgs(3))
         Assert.Equal(Descargas.OrderByDescending(Function(n) n).Select(Function(n) CStr(n)).ToArray, Columna(3))
         Llamar("listSat_ColumnClick", v.listSat, New ColumnClickEventArgs(1))
-        Assert.Equal({"Astra 1KR", "Astra 4A", "Hispasat 30W-5", "Hot Bird 13B"}, Columna(1))
+        Assert.Equal({"AsiaSat 7", "Astra 1KR", "Astra 4A", "Hispasat 30W-5", "Hot Bird 13B"}, Columna(1))
     End Sub
 
     <Fact>
@@ -124,7 +124,7 @@ Public Class Trabajos
         Directory.CreateDirectory(Destino)
         EnUI(Sub() v.folderDialog.SelectedPath = Destino)
         ConDialogos(Sub() v.menuDownAll.PerformClick(), Pulsar("OK"), Pulsar("OK"))
-        Assert.Equal({"0048.ini", "0130.ini", "0192.ini", "3300.ini"}, Directory.GetFiles(Destino).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray)
+        Assert.Equal({"0048.ini", "0130.ini", "0192.ini", "1055.ini", "3300.ini"}, Directory.GetFiles(Destino).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray)
         Assert.Equal("Hispasat 30W-5 [" & Date.Today & "]", Ini.IniGet(Path.Combine(Destino, "3300.ini"), "SATTYPE", "2"))
     End Sub
 
