@@ -15,15 +15,16 @@ Public Class fFeeds
         Dim PageBuffer(256) As Char
         Dim NumCharsRead As Integer
         Dim NewChunk As String
-        Dim MyHwr As System.Net.HttpWebRequest = _
-        System.Net.WebRequest.Create(URL)
-
+        Dim MyHwr As System.Net.HttpWebRequest
+        Dim PageReq As System.Net.HttpWebResponse = Nothing
+        Dim ResponseHTTP As HttpWebResponse = Nothing
 
         Try
+            MyHwr = System.Net.WebRequest.Create(URL)
             Me.lblestado.Text = "Scanning " & URL & " .."
             Application.DoEvents()
 
-            Dim PageReq As System.Net.HttpWebResponse = MyHwr.GetResponse
+            PageReq = MyHwr.GetResponse
 
             Dim RequestHTTP As HttpWebRequest = _
             HttpWebRequest.Create(URL)
@@ -38,7 +39,7 @@ Public Class fFeeds
 
             RequestHTTP.Timeout = 10000
 
-            Dim ResponseHTTP As HttpWebResponse = RequestHTTP.GetResponse()
+            ResponseHTTP = RequestHTTP.GetResponse()
 
             HttpStream = ResponseHTTP.GetResponseStream()
             HttpString = New StreamReader(HttpStream)
@@ -61,6 +62,9 @@ Public Class fFeeds
             PageReq.Close()
             Return Page
         Catch ex As Exception
+            ' What was opened before the failure is closed, so its connection is handed back.
+            If ResponseHTTP IsNot Nothing Then ResponseHTTP.Close()
+            If PageReq IsNot Nothing Then PageReq.Close()
             ' On any exception the error number is returned in place of the page text.
             Return Err.Number
         End Try
@@ -135,7 +139,12 @@ Public Class fFeeds
         Me.chkFeeds.Enabled = True
         Me.Button1.Enabled = True
 
-        Me.lblestado.Text = "Done, " & iI & " transponders found."
+        ' A number in place of the page is GetHTML's error, not a page without transponders.
+        If IsNumeric(html) Then
+            Me.lblestado.Text = "Error scanning " & sURL & " (" & html & ")"
+        Else
+            Me.lblestado.Text = "Done, " & iI & " transponders found."
+        End If
 
     End Sub
 

@@ -238,6 +238,13 @@ Public Class Trabajos
         Dim Ruta As String = Fichero("0192.ini")
         ConDialogos(Sub() f.btnGuardar.PerformClick(), Guardar(Ruta))
         Assert.Equal("12610,V,3327", Ini.IniGet(Ruta, "DVB", "1"))
+        ' A page the host does not have, and an address that is not one: an error, and Scan again.
+        For Each Direccion As String In {"http://www.flysat.com/nosuch.php", "flysat"}
+            EnUI(Sub() f.txtURL.Text = Direccion)
+            EnUI(Sub() f.Button1.PerformClick())
+            Esperar(Function() EnUI(Function() f.Button1.Enabled))
+            Assert.StartsWith("Error scanning " & Direccion, EnUI(Function() f.lblestado.Text))
+        Next
         EnUI(Sub() f.Close())
     End Sub
 
