@@ -12,10 +12,9 @@ Partial Public Class fMain
         TextoFeed = ""
 
         'Si el satelite esta marcado
+        If listSat.SelectedItems.Count = 0 Then Exit Sub
         Dim litem As ListViewItem = listSat.SelectedItems(0)
 
-        ' This needs a selected satellite, because SelectedItems(0) throws when the list has no
-        ' selection.
         sEstado1.Text = "Opening.. " & litem.SubItems(1).Text
         ' Opens the temporary INI path with its default Windows file association, so the viewer
         ' depends on the user's system. Nothing is selected with a satellite's own data here; the
@@ -77,7 +76,8 @@ Partial Public Class fMain
             ' failure or a reply that is not an integer sends CInt into the catch.
             valor = CInt(PeticionHTTP("http://updates.example/control/easytp/control/c_" & Format(Date.Today.Month, "0#") & "-" & Microsoft.VisualBasic.Right(CStr(Date.Today.Year), 2) & ".txt", "easytp"))
         Catch ex As Exception
-            fAbout.lbdl.Text = "DL: Error"
+            ' The label belongs to the UI thread, where My.Forms has the About box that is shown.
+            Me.Invoke(New MethodInvoker(Sub() fAbout.lbdl.Text = "DL: Error"))
         End Try
     End Sub
 
@@ -107,10 +107,13 @@ Partial Public Class fMain
         Try
             ' Newlines become "#%&" so the note is stored as one registry string, and whatever
             ' reads it back must reverse this. With no satellite selected, SelectedItems(0) throws
-            ' and the catch reports it.
-            GuardarREG(listSat.SelectedItems(0).Text, Replace(txtNote.Text, vbNewLine, "#%&"), "\" & "Notas")
-            sEstado1.Text = "Saved successfully"
-            btnSavenote.Enabled = False
+            ' and the catch reports it, as it does a write that GuardarREG could not make.
+            If GuardarREG(listSat.SelectedItems(0).Text, Replace(txtNote.Text, vbNewLine, "#%&"), "\" & "Notas") Then
+                sEstado1.Text = "Saved successfully"
+                btnSavenote.Enabled = False
+            Else
+                sEstado1.Text = "Error Reg."
+            End If
         Catch
             sEstado1.Text = "Error Reg."
         End Try
@@ -144,7 +147,7 @@ Partial Public Class fMain
             ' An empty SubCarpeta writes "upd" directly under the product key.
             GuardarREG("upd", CStr(Date.Today.Day + 15), "")
             ' A new instance is started before this one closes.
-            Process.Start(StartupName)
+            Process.Start(Path.Combine(Application.StartupPath, StartupName))
             Me.Close()
         End If
 
@@ -220,13 +223,14 @@ Module funciones
             Dim reg As RegistryKey
             Dim key As RegistryKey
 
-            reg = Registry.LocalMachine.OpenSubKey("Software\Obvitro-Software\" & Application.ProductName & SubCarpeta, True)
+            reg = Registry.LocalMachine.OpenSubKey("Software\Obvitro-Software\" & Application.ProductName & SubCarpeta)
             key = CType(reg.GetValue("Software\Obvitro-Software\" & Application.ProductName & SubCarpeta), Microsoft.Win32.RegistryKey)
 
             ' A missing value and a missing key both give "0", because a missing key leaves reg as
             ' Nothing and the catch returns "0". Callers therefore cannot tell either case apart
             ' from a stored "0".
-            Return CStr(reg.GetValue(Titulo, "0"))
+            LeerREG = CStr(reg.GetValue(Titulo, "0"))
+            reg.Close()
         Catch
             Return "0"
         End Try

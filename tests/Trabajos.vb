@@ -148,6 +148,9 @@ Public Class Trabajos
         EnUI(Sub() v.InformacionToolStripMenuItem.PerformClick())
         Assert.Equal("Transponders (Old): 3", EnUI(Function() v.lblnewtps.Text))
         Assert.Equal("Motor" & vbNewLine & "a 4.8", EnUI(Function() v.txtNote.Text))
+        ' Open with no satellite selected does not throw.
+        EnUI(Sub() v.listSat.SelectedItems.Clear())
+        EnUI(Sub() v.btnAbrir.PerformClick())
         EnUI(Sub() v.btnhide.PerformClick())
     End Sub
 
