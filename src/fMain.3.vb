@@ -58,6 +58,9 @@ Partial Public Class fMain
             firstResponse.Close()
             Return strRespose
         Catch Excepcion As Exception
+            ' What was opened before the failure is closed, so its connection is handed back.
+            If Response IsNot Nothing Then Response.Close()
+            If firstResponse IsNot Nothing Then firstResponse.Close()
             listSat.Enabled = True
             HTTPFileName = ""
             HTTPStatus = 0
@@ -114,8 +117,7 @@ Partial Public Class fMain
             StringWriter.Write(CodigoBruto)
             StringWriter.Flush() : StringWriter.Close()
 
-            ' This reads RutaTempINI, not FileName, even when a FileName was given.
-            sINIname = LeerINI(RutaTempINI, "SATTYPE", "2", "")
+            sINIname = LeerINI(FileName, "SATTYPE", "2", "")
 
             If UsarNombreHTTPEnNombreINIToolStripMenuItem.CheckState = CheckState.Checked Then
 
@@ -123,7 +125,7 @@ Partial Public Class fMain
                 ' Today.Date is formatted by the current culture settings.
                 If PonerMesYAñoININameToolStripMenuItem.CheckState = CheckState.Checked Then sINIname = sINIname & " [" & Today.Date & "]"
 
-                GuardarINI(RutaTempINI, "SATTYPE", "2", sINIname & TextoFeed)
+                GuardarINI(FileName, "SATTYPE", "2", sINIname & TextoFeed)
 
             End If
 
