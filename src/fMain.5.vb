@@ -271,7 +271,8 @@ Partial Public Class fMain
 
     End Sub
     ''' <summary>
-    ''' Allows one vote per satellite per session; Votos collects every key already voted on.
+    ''' Allows one vote per satellite per session; Votos collects every key already voted on, each
+    ''' between bars so that one key is not found inside another.
     ''' </summary>
     Private Sub SumarRate(ByVal rate As Short)
         Try
@@ -282,7 +283,7 @@ Partial Public Class fMain
             posicion = Replace(posicion, ".0º ", "")
             posicion = Replace(posicion, "º ", "")
             posicion = Replace(posicion, "º ", "")
-            If InStr(Votos, posicion) > 0 Then
+            If InStr(Votos, "|" & posicion & "|") > 0 Then
                 sEstado1.Text = "Already rate this satellite!"
                 Exit Sub
             End If
@@ -293,7 +294,7 @@ Partial Public Class fMain
             sEstado1.Text = "Rate " & rate & " points to " & listSat.SelectedItems(0).SubItems(1).Text
             ' The key is recorded only after the request and the display update succeed, so a
             ' thrown error leaves the satellite open to voting again.
-            Votos &= posicion
+            Votos &= "|" & posicion & "|"
         Catch ex As Exception
             listSat.SelectedItems(0).SubItems(4).Text = "No avaliable"
         End Try
