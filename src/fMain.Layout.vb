@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Runtime.InteropServices
 Imports System.Threading
-Imports EasyTP.ModWebCode
 
 Partial Public Class fMain
     Inherits System.Windows.Forms.Form
