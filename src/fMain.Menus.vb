@@ -194,7 +194,7 @@ Partial Public Class fMain
     End Sub
 End Class
 
-Module funciones
+Module Registro
 
     Public Function GuardarREG(ByVal Titulo As String, ByVal Parametro As String, Optional ByRef SubCarpeta As String = "") As Boolean
         Try
