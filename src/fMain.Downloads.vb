@@ -554,7 +554,7 @@ Partial Public Class fMain
         fUsals.ShowDialog()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGuardar.Click
+    Private Sub btnGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGuardar.Click
 
         TextoFeed = ""
         DescargarArchivoCache()
@@ -566,11 +566,11 @@ Partial Public Class fMain
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnbuscar.Click
+    Private Sub btnbuscar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnbuscar.Click
         CargarSatList(txtfind.Text)
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowall.Click
+    Private Sub btnShowall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowall.Click
         CargarSatList("")
         txtfind.Text = ""
     End Sub

@@ -8,7 +8,7 @@ Partial Public Class fMain
 
 
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAbrir.Click
+    Private Sub btnAbrir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAbrir.Click
         TextoFeed = ""
 
         'Si el satelite esta marcado
@@ -103,7 +103,7 @@ Partial Public Class fMain
         SumarRate(5)
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSavenote.Click
+    Private Sub btnSavenote_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSavenote.Click
         Try
             ' Newlines become "#%&" so the note is stored as one registry string, and whatever
             ' reads it back must reverse this. With no satellite selected, SelectedItems(0) throws
@@ -185,7 +185,7 @@ Partial Public Class fMain
 
     End Sub
 
-    Private Sub DescargarTodosACarpetaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuDownAll.Click
+    Private Sub menuDownAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuDownAll.Click
         DownloadAll()
     End Sub
 

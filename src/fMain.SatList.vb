@@ -411,7 +411,7 @@ Partial Public Class fMain
         End Try
         listSat.Enabled = True
     End Sub
-    Private Sub work_sats_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles work_http.DoWork
+    Private Sub work_http_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles work_http.DoWork
         ' If GetHTML fails, CodigoBruto keeps its previous value. tContr_Tick parses the page and
         ' then starts the downloads worker. Both lines change the status bar, so they run on the UI
         ' thread.
