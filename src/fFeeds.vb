@@ -75,50 +75,50 @@ Public Class fFeeds
 
         txtTPs.Text = ""
         Dim html As String = Me.GetHTML(sURL, "Opera 11.0")
-        Dim iI, iII, iIII, iFinish As Integer
+        Dim iEncontrados, iTrozo, iPalabra, iFinish As Integer
         Dim sStream, sStreamX, sExplode() As String
         ' Parsing begins 260 characters past the "Comments" header cell. If the marker is missing,
         ' InStr gives 0 and parsing starts at character 260.
-        Dim i1 As Integer = InStr(html, ">Comments</font></td>")
+        Dim iComments As Integer = InStr(html, ">Comments</font></td>")
         iFinish = InStr(html, "<b> © www.flysat.com")
 
-        sStream = Mid(html, i1 + 260)
+        sStream = Mid(html, iComments + 260)
 
         sStreamX = sStream
         sExplode = Split(sStreamX, "size=2><b>")
         Dim Code As Object
 
-        iI = 0
+        iEncontrados = 0
 
 
-        For iII = 0 To UBound(sExplode)
+        For iTrozo = 0 To UBound(sExplode)
             ' Only the first 150 characters of each piece are split on spaces. ar(0) is taken as
             ' the frequency, the first letter of ar(1) as polarity, and every numeric token from
             ' index 5 on as a code. Each code adds one line, e.g. "11055 H ... 27500" gives
             ' "1=11055,H,27500".
-            Dim ar() As String = Split(Strings.Left(sExplode(iII), 150), " ")
+            Dim ar() As String = Split(Strings.Left(sExplode(iTrozo), 150), " ")
 
             If chkFeeds.Checked = True Then
                 ' "feed" is matched case-insensitively and must appear after the first character
                 ' of the piece.
-                If InStr(LCase(sExplode(iII)), "feed") > 1 Then
+                If InStr(LCase(sExplode(iTrozo)), "feed") > 1 Then
                     If IsNumeric(ar(0)) Then
-                        For iIII = 5 To UBound(ar)
-                            Code = Replace(ar(iIII), "size=2>", "")
+                        For iPalabra = 5 To UBound(ar)
+                            Code = Replace(ar(iPalabra), "size=2>", "")
                             If IsNumeric(Code) = True Then
-                                iI = iI + 1
-                                txtTPs.Text = txtTPs.Text & iI & "=" & ar(0) & "," & Strings.Left(ar(1), 1) & "," & Code & vbNewLine
+                                iEncontrados = iEncontrados + 1
+                                txtTPs.Text = txtTPs.Text & iEncontrados & "=" & ar(0) & "," & Strings.Left(ar(1), 1) & "," & Code & vbNewLine
                             End If
                         Next
                     End If
                 End If
             Else
                 If IsNumeric(ar(0)) Then
-                    For iIII = 5 To UBound(ar)
-                        Code = Replace(ar(iIII), "size=2>", "")
+                    For iPalabra = 5 To UBound(ar)
+                        Code = Replace(ar(iPalabra), "size=2>", "")
                         If IsNumeric(Code) = True Then
-                            iI = iI + 1
-                            txtTPs.Text = txtTPs.Text & iI & "=" & ar(0) & "," & Strings.Left(ar(1), 1) & "," & Code & vbNewLine
+                            iEncontrados = iEncontrados + 1
+                            txtTPs.Text = txtTPs.Text & iEncontrados & "=" & ar(0) & "," & Strings.Left(ar(1), 1) & "," & Code & vbNewLine
                         End If
                     Next
                 End If
@@ -127,12 +127,12 @@ Public Class fFeeds
 
         ' The header is built after the loop so that "0=" can hold the final entry count. Entries
         ' are numbered from 1.
-        Dim head As String = "[SATTYPE]" & vbNewLine & "1=" & PosCode & vbNewLine & "2=FLYSAT - " & PosName & vbNewLine & "[DVB]" & vbNewLine & "0=" & iI & vbNewLine
+        Dim head As String = "[SATTYPE]" & vbNewLine & "1=" & PosCode & vbNewLine & "2=FLYSAT - " & PosName & vbNewLine & "[DVB]" & vbNewLine & "0=" & iEncontrados & vbNewLine
 
         txtTPs.Text = head & txtTPs.Text & vbNewLine & "; - Powered by EasyTP (c)2009 - 2010, Obvitro-Software 2004, and Flysat."
 
         ' Saving is allowed only when at least one entry was found.
-        If iI > 0 Then Me.btnGuardar.Enabled = True
+        If iEncontrados > 0 Then Me.btnGuardar.Enabled = True
 
         Me.box1.Enabled = True
         Me.txtURL.Enabled = True
@@ -143,7 +143,7 @@ Public Class fFeeds
         If IsNumeric(html) Then
             Me.lblestado.Text = "Error scanning " & sURL & " (" & html & ")"
         Else
-            Me.lblestado.Text = "Done, " & iI & " transponders found."
+            Me.lblestado.Text = "Done, " & iEncontrados & " transponders found."
         End If
 
     End Sub

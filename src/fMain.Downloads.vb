@@ -170,8 +170,8 @@ Partial Public Class fMain
         Dim txtfeedsIni As String = ""
         Dim arrayINI As New ArrayList
         Dim txtfeedsINISat As String = ""
-        Dim Vueltas As Short
-        Dim Porque As Boolean = False
+        Dim PosIgual As Short
+        Dim FinCabecera As Boolean = False
 
         Dim oSr As System.IO.StreamReader
         Dim oSw As System.IO.StreamWriter
@@ -196,11 +196,11 @@ Partial Public Class fMain
         For Each Linea In arrayINI
             'Buscar numero del sat [DVB] - 0=?
 
-            If Porque = False Then txtfeedsIni &= (Linea & vbNewLine)
-            ' The header line is appended before this test sets Porque, so the "2=" line itself is
+            If FinCabecera = False Then txtfeedsIni &= (Linea & vbNewLine)
+            ' The header line is appended before this test sets FinCabecera, so the "2=" line itself is
             ' kept and copying stops right after it.
             If Microsoft.VisualBasic.Left(Linea, 2) = "2=" Then
-                Porque = True
+                FinCabecera = True
 
             End If
 
@@ -213,8 +213,8 @@ Partial Public Class fMain
 
             If enfeed = True Then
                 ' InStr gives 0 when the line has no "=", and then SatActual is the whole line.
-                Vueltas = InStr(Linea, "=")
-                SatActual = Microsoft.VisualBasic.Right(Linea, Microsoft.VisualBasic.Len(Linea) - Vueltas)
+                PosIgual = InStr(Linea, "=")
+                SatActual = Microsoft.VisualBasic.Right(Linea, Microsoft.VisualBasic.Len(Linea) - PosIgual)
                 ' Only values whose first two characters are numeric are kept. For example,
                 ' "12=11727,V,27500" gives SatActual "11727,V,27500" and, as the first match, is
                 ' written as "1=11727,V,27500".
@@ -309,20 +309,20 @@ Partial Public Class fMain
             ' This flag is shared, so it turns off the cross-thread check for every control in the
             ' process.
             Control.CheckForIllegalCrossThreadCalls = False
-            Dim queso As String = PeticionHTTP("http://counter.example/control/easytp/downloads.dat", "easytp")
-            Dim lineslist() As String = Split(queso, vbNewLine)
-            Dim dik As Short
-            For dik = 0 To listSat.Items.Count - 1
-                Dim posicion As String = listSat.Items(dik).Text
+            Dim Respuesta As String = PeticionHTTP("http://counter.example/control/easytp/downloads.dat", "easytp")
+            Dim lineslist() As String = Split(Respuesta, vbNewLine)
+            Dim i As Short
+            For i = 0 To listSat.Items.Count - 1
+                Dim posicion As String = listSat.Items(i).Text
                 posicion = Replace(posicion, ".0º ", "")
                 posicion = Replace(posicion, ".0º ", "")
                 posicion = Replace(posicion, "º ", "")
                 posicion = Replace(posicion, "º ", "")
-                Dim ga As Short
-                For ga = 0 To UBound(lineslist, 1)
-                    Dim wnofa As String() = Split(lineslist(ga), "=")
-                    If wnofa(0) = posicion Then
-                        listSat.Items(dik).SubItems(3).Text = wnofa(1)
+                Dim j As Short
+                For j = 0 To UBound(lineslist, 1)
+                    Dim Campos As String() = Split(lineslist(j), "=")
+                    If Campos(0) = posicion Then
+                        listSat.Items(i).SubItems(3).Text = Campos(1)
                     End If
                 Next
             Next
@@ -335,24 +335,24 @@ Partial Public Class fMain
     Private Sub MostrarRates()
         Try
             Control.CheckForIllegalCrossThreadCalls = False
-            Dim queso As String = PeticionHTTP("http://counter.example/control/easytp/rates.dat", "easytp")
-            Dim lineslist() As String = Split(queso, vbNewLine)
-            Dim dik As Short
-            Dim kkd As Integer
-            For dik = 0 To listSat.Items.Count - 1
-                Dim posicion As String = listSat.Items(dik).Text
+            Dim Respuesta As String = PeticionHTTP("http://counter.example/control/easytp/rates.dat", "easytp")
+            Dim lineslist() As String = Split(Respuesta, vbNewLine)
+            Dim i As Short
+            Dim Puntos As Integer
+            For i = 0 To listSat.Items.Count - 1
+                Dim posicion As String = listSat.Items(i).Text
                 posicion = Replace(posicion, ".0º ", "")
                 posicion = Replace(posicion, ".0º ", "")
                 posicion = Replace(posicion, "º ", "")
                 posicion = Replace(posicion, "º ", "")
-                Dim ga As Short
-                For ga = 0 To UBound(lineslist, 1)
-                    Dim wnofa As String() = Split(lineslist(ga), "=")
-                    If wnofa(0) = posicion Then
+                Dim j As Short
+                For j = 0 To UBound(lineslist, 1)
+                    Dim Campos As String() = Split(lineslist(j), "=")
+                    If Campos(0) = posicion Then
                         ' The value must convert to an Integer. Otherwise the catch shows "0" on
                         ' the selected item, and the items not yet reached stay unfilled.
-                        kkd = wnofa(1)
-                        listSat.Items(dik).SubItems(4).Text = kkd
+                        Puntos = Campos(1)
+                        listSat.Items(i).SubItems(4).Text = Puntos
                     End If
                 Next
             Next
@@ -487,13 +487,13 @@ Partial Public Class fMain
                 lblnewtps.Text = "Transponders (Old): " & LeerREG(.SubItems(0).Text, "\Transponders")
                 lblorbitalpos.Text = "Orbital Position: " & .SubItems(0).Text
                 GuardarREG(.SubItems(0).Text, LeerINI(RutaTempINI, "DVB", "0", "", ""), "\Transponders")
-                Dim xt As String = .SubItems(0).Text
-                xt = Replace(xt, ".0º ", "")
-                xt = Replace(xt, ".0º ", "")
-                xt = Replace(xt, "º ", "")
-                xt = Replace(xt, "º ", "")
+                Dim posicion As String = .SubItems(0).Text
+                posicion = Replace(posicion, ".0º ", "")
+                posicion = Replace(posicion, ".0º ", "")
+                posicion = Replace(posicion, "º ", "")
+                posicion = Replace(posicion, "º ", "")
                 ' Uses the same position key as the counter service; "19.2º E" gives "19.2E".
-                LinkWeb = "http://es.kingofsat.net/pos-" & xt & ".php"
+                LinkWeb = "http://es.kingofsat.net/pos-" & posicion & ".php"
 
             End With
             ' Notes are stored with "#%&" in place of line breaks, and a stored "0" is shown as an

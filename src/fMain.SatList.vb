@@ -27,7 +27,7 @@ Partial Public Class fMain
             HTTPStatus = 0
             listSat.Items.Clear()
 
-            Dim _int As Short, f, p As Integer
+            Dim i As Short, f, p As Integer
 
             ' InStr is 1-based and returns 0 when a marker is absent; then Mid gets start 0 and
             ' throws, so the Catch below reports the error and disables the list.
@@ -48,11 +48,11 @@ Partial Public Class fMain
 
             ' Element 0 is the text before the first "HREF=", so entries start at 1. With no links
             ' the loop does nothing and listSat.Items(0) below throws into the Catch.
-            For _int = 1 To UBound(arr)
+            For i = 1 To UBound(arr)
                 ' Keeps the form responsive while a long page is parsed on the calling thread.
                 System.Windows.Forms.Application.DoEvents()
 
-                Dim sINFO() As String = Split(arr(_int), """")
+                Dim sINFO() As String = Split(arr(i), """")
                 ' The title with coordinates sits between the second pair of quotes. Example: "Sat
                 ' A (19.2&deg;E)" gives name "Sat A", position "19.2º E", lstLatLon "19.2E" and
                 ' URL "dl.php?pos=19.2E&fkhz=0".

@@ -22,7 +22,7 @@ Partial Public Class fMain
     ' Procedimiento magico
     Function GetHTML(ByVal URL As String, ByVal UserAgent As String) As String
         Dim firstRequest As System.Net.HttpWebRequest = System.Net.HttpWebRequest.Create(URL)
-        Dim strRespose As String, request As System.Net.HttpWebRequest, Response As System.Net.HttpWebResponse, firstResponse As System.Net.HttpWebResponse, StrBuffer(0 To 256) As Char, charactersReaded As Integer, strChunk As String, streamRes As System.IO.Stream, strmReader As System.IO.StreamReader
+        Dim strResponse As String, request As System.Net.HttpWebRequest, Response As System.Net.HttpWebResponse, firstResponse As System.Net.HttpWebResponse, StrBuffer(0 To 256) As Char, charactersReaded As Integer, strChunk As String, streamRes As System.IO.Stream, strmReader As System.IO.StreamReader
         Try
             System.Windows.Forms.Application.DoEvents()
             ' The first request sends no user agent and is only read for its Content-disposition
@@ -39,11 +39,11 @@ Partial Public Class fMain
             strmReader = New System.IO.StreamReader(streamRes)
             ' The buffer holds 257 characters but each read fills at most 256.
             charactersReaded = strmReader.Read(StrBuffer, 0, 256)
-            strRespose = ""
+            strResponse = ""
             Do While charactersReaded > 0
                 strChunk = New String(StrBuffer, 0, charactersReaded)
                 charactersReaded = strmReader.Read(StrBuffer, 0, 256)
-                strRespose &= strChunk
+                strResponse &= strChunk
             Loop
             If Lang = "en" Then
                 sEstado1.Text = URL & " ..."
@@ -56,7 +56,7 @@ Partial Public Class fMain
             streamRes.Close()
             Response.Close()
             firstResponse.Close()
-            Return strRespose
+            Return strResponse
         Catch Excepcion As Exception
             ' What was opened before the failure is closed, so its connection is handed back.
             If Response IsNot Nothing Then Response.Close()

@@ -25,8 +25,8 @@ Public Class fUsals
             Dim s1 As String 'Longi variable aux
 
             Dim ssT As Integer 'Satelite valor entero Aux
-            Dim Latitud As Integer
-            Dim Longi As Long
+            Dim Longitud As Integer
+            Dim Angulo As Long
 
             'Sacar numero satelite de gms llegir
 
@@ -44,21 +44,21 @@ Public Class fUsals
             'Sacar Longitud 
             If comboLong.Text = "Este" Then
                 ' East is negative, the same as for the satellite. CInt rounds away the decimals.
-                Latitud = CInt("-" & txtLong.Text)
+                Longitud = CInt("-" & txtLong.Text)
             Else
-                Latitud = CInt(txtLong.Text)
+                Longitud = CInt(txtLong.Text)
             End If
 
 
 
 
-            iSatD = ssT - Latitud
+            iSatD = ssT - Longitud
 
             ' For example, satellite 19 E gives -19 and longitude 3 Este gives -3, so -16 × 1.15 =
             ' -18.4, which CLng makes -18.
-            Longi = CLng(iSatD * 1.15)
+            Angulo = CLng(iSatD * 1.15)
 
-            lblresult.Text = Longi & "º"
+            lblresult.Text = Angulo & "º"
 
         Catch
 
