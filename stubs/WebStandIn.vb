@@ -76,14 +76,14 @@ Module WebStandIn
             Loop
             Dim Url As String = Peticion.Split(" "c)(1)
             If Url.StartsWith("/") AndAlso Cabeceras.ContainsKey("Host") Then Url = "http://" & Cabeceras("Host") & Url
-            Dim Estado2 As Integer = 200, Extra As String = "", Cuerpo As String
+            Dim EstadoHTTP As Integer = 200, Extra As String = "", Cuerpo As String
             Dim Agente As String = ""
             Cabeceras.TryGetValue("User-Agent", Agente)
             SyncLock Cerrojo
-                Cuerpo = Responder(New Uri(Url), Agente, Estado2, Extra)
+                Cuerpo = Responder(New Uri(Url), Agente, EstadoHTTP, Extra)
             End SyncLock
             Dim Datos() As Byte = Encoding.UTF8.GetBytes(Cuerpo)
-            Dim Cabecera As String = "HTTP/1.1 " & Estado2 & If(Estado2 = 200, " OK", " Not Found") & vbCrLf & _
+            Dim Cabecera As String = "HTTP/1.1 " & EstadoHTTP & If(EstadoHTTP = 200, " OK", " Not Found") & vbCrLf & _
                 "Content-Type: text/html; charset=utf-8" & vbCrLf & Extra & _
                 "Content-Length: " & Datos.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf
             Dim Bytes() As Byte = Encoding.ASCII.GetBytes(Cabecera)
