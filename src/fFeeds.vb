@@ -76,7 +76,7 @@ Public Class fFeeds
         txtTPs.Text = ""
         Dim html As String = Me.GetHTML(sURL, "Opera 11.0")
         Dim iEncontrados, iTrozo, iPalabra, iFinish As Integer
-        Dim sStream, sStreamX, sExplode() As String
+        Dim sStream, sExplode() As String
         ' Parsing begins 260 characters past the "Comments" header cell. If the marker is missing,
         ' InStr gives 0 and parsing starts at character 260.
         Dim iComments As Integer = InStr(html, ">Comments</font></td>")
@@ -84,8 +84,7 @@ Public Class fFeeds
 
         sStream = Mid(html, iComments + 260)
 
-        sStreamX = sStream
-        sExplode = Split(sStreamX, "size=2><b>")
+        sExplode = Split(sStream, "size=2><b>")
         Dim Code As Object
 
         iEncontrados = 0
@@ -191,13 +190,9 @@ Public Class fFeeds
         ' characters.
         saveDialog.FileName = txtTPs.Text.Substring((InStr(txtTPs.Text.Substring(0, 25), "1=") + 1), 4)
         saveDialog.Filter = "DVB/PCTV (*.ini)|*.ini|Text (*.txt)|*.txt"
-        Dim FileName As String = ""
         Me.DialogResult = saveDialog.ShowDialog()
         If DialogResult = Windows.Forms.DialogResult.OK Then
-            If FileName = "" Then
-                FileName = saveDialog.FileName
-            End If
-            Dim SW As System.IO.StreamWriter = New System.IO.StreamWriter(FileName)
+            Dim SW As System.IO.StreamWriter = New System.IO.StreamWriter(saveDialog.FileName)
             SW.Write(txtTPs.Text)
             SW.Flush()
             SW.Close()

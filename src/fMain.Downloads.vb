@@ -533,7 +533,7 @@ Partial Public Class fMain
     End Sub
 
     Private Sub txtfind_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtfind.KeyPress
-        If e.KeyChar = Convert.ToChar(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             ' Marking Enter as handled stops the TextBox from processing the key itself, so only
             ' the search runs.
             e.Handled = True

@@ -108,7 +108,7 @@ Partial Public Class fMain
             ' Newlines become "#%&" so the note is stored as one registry string, and whatever
             ' reads it back must reverse this. With no satellite selected, SelectedItems(0) throws
             ' and the catch reports it, as it does a write that GuardarREG could not make.
-            If GuardarREG(listSat.SelectedItems(0).Text, Replace(txtNote.Text, vbNewLine, "#%&"), "\" & "Notas") Then
+            If GuardarREG(listSat.SelectedItems(0).Text, Replace(txtNote.Text, vbNewLine, "#%&"), "\Notas") Then
                 sEstado1.Text = "Saved successfully"
                 btnSavenote.Enabled = False
             Else
@@ -198,14 +198,12 @@ Module Registro
 
     Public Function GuardarREG(ByVal Titulo As String, ByVal Parametro As String, Optional ByRef SubCarpeta As String = "") As Boolean
         Try
-            Dim reg As RegistryKey
             Dim key As RegistryKey
 
-            reg = Registry.LocalMachine
             ' SubCarpeta must begin with "\", as "\Notas" does, to become a child key.
             ' CreateSubKey opens the key if it exists. Writing under LocalMachine normally needs
             ' administrator rights, and any failure returns False instead of throwing.
-            key = reg.CreateSubKey("Software\Obvitro-Software\" & Application.ProductName & SubCarpeta)
+            key = Registry.LocalMachine.CreateSubKey("Software\Obvitro-Software\" & Application.ProductName & SubCarpeta)
 
             key.SetValue(Titulo, Parametro)
             ' Closing the key writes the value at once; Mono would otherwise write it later, and an
@@ -221,10 +219,8 @@ Module Registro
         Try
 
             Dim reg As RegistryKey
-            Dim key As RegistryKey
 
             reg = Registry.LocalMachine.OpenSubKey("Software\Obvitro-Software\" & Application.ProductName & SubCarpeta)
-            key = CType(reg.GetValue("Software\Obvitro-Software\" & Application.ProductName & SubCarpeta), Microsoft.Win32.RegistryKey)
 
             ' A missing value and a missing key both give "0", because a missing key leaves reg as
             ' Nothing and the catch returns "0". Callers therefore cannot tell either case apart

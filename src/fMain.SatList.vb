@@ -90,7 +90,7 @@ Partial Public Class fMain
                     If lstLatLon.Length = 3 Then lstID = "0" & lstLatLon
                     If lstLatLon.Length = 4 Then lstID = lstLatLon
                 End If
-                satListItem.SubItems.Add(lstID.ToString)
+                satListItem.SubItems.Add(lstID)
                 satListItem.Tag = lstURL
                 listSat.Items.Add(satListItem)
             Next
@@ -308,9 +308,8 @@ Partial Public Class fMain
         ComprobarSatList()
     End Sub
     Private Sub CargarConfiguracion()
-        Dim retval As String = ""
         ' When "upd" reads "0", nothing is restored and the designer values stay.
-        If LeerREG("upd", retval) = "0" Then
+        If LeerREG("upd") = "0" Then
         Else
             Me.PersonalizarNombreININameToolStripMenuItem.CheckState = LeerREG("personalizar")
             Me.PonerMesYAñoININameToolStripMenuItem.CheckState = LeerREG("ponerfecha")

@@ -5,8 +5,7 @@ Partial Public Class fMain
 
     ' Procedimiento bueno
     Function LeerINI(ByVal sRutaINI As String, ByRef sSeccion As String, ByRef sClave As String, Optional ByRef sValor As String = "", Optional ByRef Defecto As String = "") As String
-        Dim CONTENIDO As String = ""
-        CONTENIDO = mINI.IniGet(sRutaINI, sSeccion, sClave, sValor)
+        Dim CONTENIDO As String = mINI.IniGet(sRutaINI, sSeccion, sClave, sValor)
         ' An empty value and a missing key both return Defecto.
         If CONTENIDO = "" Then
             Return Defecto
